@@ -103,6 +103,9 @@ Public Class Form_EmptyFinder
     Private Sub NumericUpDown1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown1.ValueChanged 'Event thta occurs when the number in the file num changes
         UpdateREG()
     End Sub 'Event thta occurs when the number in the file num changes
+    Private Sub NumericUpDown2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NumericUpDown2.ValueChanged 'Event that occurs when the number in the folder num changes
+        UpdateREG()
+    End Sub 'Event that occurs when the number in the folder num changes
     Private Sub TextBox_Path_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox_Path.TextChanged
         ' Only paths that exist are saved, so a half-typed path never replaces the last good one.
         If My.Computer.FileSystem.DirectoryExists(TextBox_Path.Text) Then
