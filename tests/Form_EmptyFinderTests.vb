@@ -179,8 +179,9 @@ Public Class Form_EmptyFinderTests
         Search(Form, 0, 0)
         Dim Saved As String = Path.Combine(Root, "results.rtf")
         Answer("Save", AddressOf Form.Button_Save.PerformClick, Sub(Dialog) ControlsOf(Dialog).OfType(Of ComboBox).First(Function(Box) Box.DropDownStyle = ComboBoxStyle.DropDown).Text = Saved)
-        Assert.StartsWith("{\rtf", File.ReadAllText(Saved))
-        Assert.Contains("empty", File.ReadAllText(Saved))
+        Dim Written As String = File.ReadAllText(Saved)
+        Assert.StartsWith("{\rtf", Written)
+        Assert.Contains("empty", Written)
     End Sub
 
     <Fact>
