@@ -174,6 +174,8 @@ Public Class Form_EmptyFinder
         Else
             e.HasMorePages = False
         End If
+        StringFormat.Dispose() 'Each page makes its own format and font
+        PrintFont.Dispose()
     End Sub 'Event to print the document
     ''' <summary>
     ''' Walks the tree depth first with its own stack instead of recursion. Subfolders are popped in
@@ -183,7 +185,7 @@ Public Class Form_EmptyFinder
         Try
             Dim foundCount As Integer = 0
             Dim stack As Stack(Of String) = New Stack(Of String)()
-            stack.Push(TextBox_Path.Text)
+            stack.Push(Me.Invoke(New Func(Of String)(Function() TextBox_Path.Text))) 'Read on the UI thread, which owns the text box
 
             'While there are items on the stack
             While stack.Count > 0
@@ -228,6 +230,7 @@ Public Class Form_EmptyFinder
             ' Timer1 watches this flag to show the results and reset the button.
             ThreadRunning = False
         Catch ex As Exception
+            ThreadRunning = False 'Let Timer1 restore the form after an error
         End Try
     End Sub 'Procedure that allows for searching of the database
     Private Sub Button_StartStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_StartStop.Click 'Event that occurs when the start Stop Button is pressed
@@ -247,8 +250,8 @@ Public Class Form_EmptyFinder
                 Dim Response As DialogResult
                 Response = MessageBox.Show("Are you sure you wish to stop the current search?" + vbCrLf + "This will stop the search" + vbCrLf + vbCrLf + "Are you sure you wish to stop ther search?", "Stop Search", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) 'Ask the user if they want to stop the search. This will avoid misfires
                 If Response = Windows.Forms.DialogResult.Yes Then 'Check if the user wanted to stop the search
-                    ' The flag is cleared here because an aborted thread does not reach its own
-                    ' reset. Timer1 then restores the form.
+                    ' The flag is cleared here too, so the loop ends at its next check should the
+                    ' abort come late. Timer1 then restores the form.
                     ThreadRunning = False
                     SearchThread.Abort()
                 End If
